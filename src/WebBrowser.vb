@@ -35,7 +35,7 @@ Public Class WebBrowser
     ''' <summary>
     ''' Settings store for the screenshot options. The keys are written in Load.
     ''' </summary>
-    Dim cfg As AppSettings
+    Dim cfg As New AppSettings(AppSettings.Config.PrivateFile)
 
     ''' <summary>
     ''' Dispatch is on the Tag strings set in the designer, so renaming a Tag silently disables its
@@ -302,7 +302,7 @@ Public Class WebBrowser
     Private Sub MenuItem30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
         'open new window
         NewFromMenu = True
-        WB.Navigate(CurUrl)
+        WB.Navigate(CurUrl, BrowserNavConstants.navOpenInNewWindow)
     End Sub
 
     Private Sub MenuItem37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
@@ -468,6 +468,22 @@ Public Class WebBrowser
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub MenuItem50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem50.Click
+        ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(tbHome))
+    End Sub
+
+    Private Sub MenuItem53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem53.Click
+        ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(tbForward))
+    End Sub
+
+    Private Sub MenuItem54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem54.Click
+        ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(tbBack))
+    End Sub
+
+    Private Sub MenuItem55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem55.Click
+        ToolBar1_ButtonClick(ToolBar1, New ToolBarButtonClickEventArgs(tbStop))
     End Sub
 
     Private Sub MenuItem60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem60.Click
@@ -655,7 +671,7 @@ Public Class WebBrowser
         Options
     End Enum
 
-    Private cmdGUID As Guid
+    Private cmdGUID As New Guid("ED016940-BD5B-11CF-BA4E-00C04FD70816")
     ''' <summary>
     ''' The loaded document is used as the command target. With no document loaded the call fails
     ''' and the error is shown in a message box.
@@ -734,10 +750,12 @@ Public Class WebBrowser
         Try
             If AllowPopups = False Then
                 e.cancel = True
+                NewFromMenu = False
                 Beep()
                 Exit Sub
 
             ElseIf NewFromMenu = True Then
+                NewFromMenu = False
                 Dim frmNew As New WebBrowser
                 ' The title is set before Show because Load skips GoHome only when the title is
                 ' "New Window". Otherwise the home page would replace the URL navigated to on the
