@@ -174,10 +174,11 @@ Namespace Global.AxSHDocVw
             RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = 0, .progressMax = 100})
             Dim secure As Boolean = address.StartsWith("https:", StringComparison.OrdinalIgnoreCase)
             RaiseEvent SetSecureLockIcon(Me, New DWebBrowserEvents2_SetSecureLockIconEvent With {.secureLockIcon = If(secure, SecureLockIconConstants.secureLockIconSecure128Bit, SecureLockIconConstants.secureLockIconUnsecure)})
+            Dim html As String = ""
             Try
                 Dim uri As New Uri(address)
                 If uri.IsFile Then
-                    Display(address, File.ReadAllText(uri.LocalPath))
+                    html = File.ReadAllText(uri.LocalPath)
                 ElseIf uri.Scheme = uri.UriSchemeHttp OrElse uri.Scheme = uri.UriSchemeHttps Then
                     client = New WebClient
                     AddHandler client.DownloadProgressChanged, Sub(s, p) RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = p.ProgressPercentage, .progressMax = 100})
@@ -185,12 +186,12 @@ Namespace Global.AxSHDocVw
                                                                    If Not d.Cancelled Then Display(address, If(d.Error Is Nothing, d.Result, d.Error.Message))
                                                                End Sub
                     client.DownloadStringAsync(uri)
-                Else
-                    Display(address, "")
+                    Return
                 End If
             Catch ex As Exception
-                Display(address, ex.Message)
+                html = ex.Message
             End Try
+            Display(address, html)
         End Sub
 
         ''' <summary>
