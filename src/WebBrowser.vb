@@ -145,6 +145,8 @@ Public Class WebBrowser
             cfg.SaveSetting("RecordRate", 3)
         End If
 
+        ' Mono stacks ToolBar1's window over the camera icon; raised, the icon gets the clicks.
+        pbScreenshot.BringToFront()
     End Sub
 
     ''' <summary>
