@@ -64,8 +64,12 @@ Namespace Global.Fusion8Design.Cropper
             End If
         End Sub
 
+        ''' <summary>
+        ''' A copy: Mono's clipboard keeps the Image itself until it is pasted, and the caller
+        ''' disposes its own.
+        ''' </summary>
         Public Sub SaveToClipboard()
-            Clipboard.SetImage(image)
+            Clipboard.SetImage(New Bitmap(image))
         End Sub
 
         Public Sub Print()

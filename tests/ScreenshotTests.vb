@@ -1,4 +1,6 @@
+Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Threading
+Imports System.Threading.Tasks
 
 Public Class ScreenshotTests
 
@@ -22,6 +24,30 @@ Public Class ScreenshotTests
                    Assert.Equal(captures, Directory.GetFiles(folder))
                    Assert.All(captures, Sub(capture) Assert.EndsWith(".png", capture))
                    Settings().SaveSetting("Record", False)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardCaptureCanBePastedInAnotherProgramAfterTheBrowserDisposesItsBitmap()
+        Ui.Run(Sub()
+                   Dim browser As WebBrowser = StartBrowser()
+                   Settings().SaveSetting("Format", "Clipboard")
+                   Raise(browser.pbScreenshot, "OnClick", EventArgs.Empty)
+                   ' Back in the message loop, as after a user's click. Mono's own Clipboard.GetImage
+                   ' reads no picture back: another program's paste gets it as a serialized Image.
+                   Application.DoEvents()
+                   Dim paste As Process = Process.Start(New ProcessStartInfo("xclip", "-selection clipboard -t BITMAP -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                   Try
+                       Dim pasted As New MemoryStream
+                       Dim reading As Task = paste.StandardOutput.BaseStream.CopyToAsync(pasted)
+                       WaitFor(Function() reading.IsCompleted)
+                       pasted.Position = 0
+                       Using image As Image = New BinaryFormatter().Deserialize(pasted)
+                           Assert.Equal(New Size(browser.Width - 26, browser.Height - 130), image.Size)
+                       End Using
+                   Finally
+                       If Not paste.HasExited Then paste.Kill()
+                   End Try
                End Sub)
     End Sub
 
