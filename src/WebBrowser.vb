@@ -780,11 +780,12 @@ Public Class WebBrowser
     End Sub
 
     ''' <summary>
-    ''' Maximum is set first so Value is checked against the new range.
+    ''' Maximum is set first so Value is checked against the new range. Progress is -1 when the
+    ''' download is done and may run past progressMax, so only the range is shown.
     ''' </summary>
     Private Sub WB_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent) Handles WB.ProgressChange
         pBar.Maximum = e.progressMax
-        pBar.Value = e.progress
+        If e.progress >= 0 Then pBar.Value = Math.Min(e.progress, e.progressMax)
     End Sub
 
     ''' <summary>

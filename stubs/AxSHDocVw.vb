@@ -214,6 +214,8 @@ Namespace Global.AxSHDocVw
             Next
             Document = New PageDocument(Me)
             RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = 100, .progressMax = 100})
+            ' As the control does, a finished download reports progress -1.
+            RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = -1, .progressMax = 100})
             RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent With {.text = "Done"})
             RaiseEvent DocumentComplete(Me, New DWebBrowserEvents2_DocumentCompleteEvent)
         End Sub
