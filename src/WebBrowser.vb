@@ -1145,6 +1145,6 @@ Public Class WebBrowser
     <System.Runtime.InteropServices.ComImportAttribute()> <System.Runtime.InteropServices.GuidAttribute("b722bccb-4e68-101b-a2bc-00aa00404770")> <System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)> Public Interface IOleCommandTarget
         Sub QueryStatus(ByRef pguidCmdGroup As System.Guid, ByVal cCmds As UInteger, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPArray, SizeParamIndex:=1)> ByVal prgCmds As OLECMD, ByRef pCmdText As OLECMDTEXT)
 
-        Sub Exec(ByRef pguidCmdGroup As System.Guid, ByVal nCmdId As Long, ByVal nCmdExecOpt As Long, ByRef pvaIn As Object, ByRef pvaOut As Object)
+        Sub Exec(ByRef pguidCmdGroup As System.Guid, ByVal nCmdId As UInteger, ByVal nCmdExecOpt As UInteger, ByRef pvaIn As Object, ByRef pvaOut As Object)
     End Interface
 End Class

@@ -305,7 +305,7 @@ Namespace Global.AxSHDocVw
             ''' <summary>
             ''' 1 Find, 2 View Source, 3 Options.
             ''' </summary>
-            Public Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As Long, ByVal nCmdExecOpt As Long, ByRef pvaIn As Object, ByRef pvaOut As Object) Implements Global.Sylenix.Programs.ExampleBrowser.WebBrowser.IOleCommandTarget.Exec
+            Public Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As UInteger, ByVal nCmdExecOpt As UInteger, ByRef pvaIn As Object, ByRef pvaOut As Object) Implements Global.Sylenix.Programs.ExampleBrowser.WebBrowser.IOleCommandTarget.Exec
                 If pguidCmdGroup <> CGID_IWebBrowser Then Throw New COMException("Unknown command group.", OLECMDERR_E_UNKNOWNGROUP)
                 Select Case nCmdId
                     Case 1
