@@ -606,7 +606,8 @@ Public Class WebBrowser
                     mlist.Items.Add(strBuffer)
                 End If
             Loop While Not strBuffer Is Nothing
-            strArray = Split(mlist.Items(1), "URL=", -1, CompareMethod.Text)
+            ' A property section may come before [InternetShortcut], so the URL line is looked up.
+            strArray = Split(mlist.Items(mlist.FindString("URL=")), "URL=", -1, CompareMethod.Text)
             GetUrl = strArray(1)
         Catch ex As Exception
         Finally
@@ -625,7 +626,7 @@ Public Class WebBrowser
     End Sub
 
     Private Sub tvFavorites_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvFavorites.DoubleClick
-        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Then
+        If InStr(CurNode.Tag, "http://", CompareMethod.Text) OrElse InStr(CurNode.Tag, "https://", CompareMethod.Text) Then
             WB.Navigate(CurNode.Tag)
         End If
     End Sub

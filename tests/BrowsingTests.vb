@@ -283,6 +283,26 @@ Public Class BrowsingTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Mono has no Favorites folder, so the shortcut is read by GetUrl, as LoadFavorites reads each
+    ''' file there, and its node is added by hand.
+    ''' </summary>
+    <Fact>
+    Public Sub FavoriteShortcutWithAPropertySectionFirstOpensItsSecureAddressOnDoubleClick()
+        Ui.Run(Sub()
+                   Dim browser As WebBrowser = StartBrowser()
+                   Dim shortcut As String = Path.Combine(NewFolder(), "Secure.url")
+                   Dim address As String = "https://127.0.0.1:1/secure"
+                   File.WriteAllLines(shortcut, {"[{000214A0-0000-0000-C000-000000000046}]", "Prop3=19,2", "[InternetShortcut]", "URL=" & address})
+                   Dim read As Reflection.MethodInfo = GetType(WebBrowser).GetMethod("GetUrl", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                   Dim favorite As New TreeNode("Secure") With {.Tag = read.Invoke(browser, {shortcut})}
+                   browser.tvFavorites.Nodes(0).Nodes.Add(favorite)
+                   browser.tvFavorites.SelectedNode = favorite
+                   Loads(browser, Sub() Raise(browser.tvFavorites, "OnDoubleClick", EventArgs.Empty))
+                   Assert.Equal(address, browser.cmbURL.Text)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub SendShortcutWritesItToTheDesktopAndPrivacyReportNamesItsDialog()
         Ui.Run(Sub()
