@@ -200,7 +200,7 @@ Public Class WebBrowser
             'show properties
             WB.ExecWB(OLECMDID.OLECMDID_PROPERTIES, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -215,7 +215,7 @@ Public Class WebBrowser
                 WB.Navigate(cdlOpen.FileName)
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -233,7 +233,7 @@ Public Class WebBrowser
             'show page setup dialog
             WB.ExecWB(OLECMDID.OLECMDID_PAGESETUP, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -242,7 +242,7 @@ Public Class WebBrowser
             'print current page
             WB.ExecWB(OLECMDID.OLECMDID_PRINT, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -251,7 +251,7 @@ Public Class WebBrowser
             'show print preview dialog
             WB.ExecWB(OLECMDID.OLECMDID_PRINTPREVIEW, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -259,7 +259,7 @@ Public Class WebBrowser
         Try
             WB.ExecWB(OLECMDID.OLECMDID_SAVEAS, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "PSC Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "PSC Example Browser")
         End Try
     End Sub
 
@@ -283,7 +283,7 @@ Public Class WebBrowser
             'copy selected text
             WB.ExecWB(OLECMDID.OLECMDID_COPY, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -292,7 +292,7 @@ Public Class WebBrowser
         Try
             WB.ExecWB(OLECMDID.OLECMDID_SELECTALL, OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT, WB.Document(), New Object)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "Example Browser")
         End Try
     End Sub
 
@@ -397,12 +397,10 @@ Public Class WebBrowser
     End Sub
 
     ''' <summary>
-    ''' ivar is True, so the second case is the checked state. The bars are hidden before maximizing
-    ''' and shown again before restoring.
+    ''' The bars are hidden before maximizing and shown again before restoring.
     ''' </summary>
     Private Sub MenuItem38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
         'this will toggle the full screen view
-        Dim ivar As Boolean = True
         MenuItem38.Checked = Not MenuItem38.Checked
         Select Case MenuItem38.Checked
             Case False
@@ -415,7 +413,7 @@ Public Class WebBrowser
                 WB.FullScreen = False
                 ' The address bar follows ToolBar2, which has just moved back.
                 SetAddyBar()
-            Case ivar
+            Case True
                 ToolBar1.Visible = False
                 ToolBar2.Visible = False
                 StatusBar1.Visible = False
@@ -686,7 +684,7 @@ Public Class WebBrowser
             ct = WB.Document 'need a commandtarget inteface pointer
             ct.Exec(cmdGUID, MiscCommandTarget.ViewSource, 0, Nothing, Nothing)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "PSC Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "PSC Example Browser")
         End Try
     End Sub
     Public Sub Find()
@@ -695,7 +693,7 @@ Public Class WebBrowser
             ct = WB.Document 'need a commandtarget inteface pointer
             ct.Exec(cmdGUID, MiscCommandTarget.Find, 0, Nothing, Nothing)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "PSC Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "PSC Example Browser")
         End Try
     End Sub
     Public Sub InternetOptions()
@@ -704,7 +702,7 @@ Public Class WebBrowser
             ct = WB.Document 'need a commandtarget inteface pointer
             ct.Exec(cmdGUID, MiscCommandTarget.Options, 0, Nothing, Nothing)
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, 64, "PSC Example Browser")
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Information, "PSC Example Browser")
         End Try
     End Sub
 
